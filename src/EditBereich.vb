@@ -1,11 +1,11 @@
 Public Class EditBereich
-    Private m_ds As TORTERIO.XMLStructure.TORTERIODataSource
+    Private m_ds As ISH.XMLStructure.ISHDataSource
     ''' <summary>
-    ''' Grid rows map to rows of this table by position: delete looks up m_dt(e.RowIndex), and
+    ''' Grid rows map to rows of this table by position: delete looks up m_dt.Rows(e.RowIndex), and
     ''' Speichern scans this table for modified rows.
     ''' </summary>
     Private m_dt As DataTable
-    Sub New(ds As TORTERIO.XMLStructure.TORTERIODataSource)
+    Sub New(ds As ISH.XMLStructure.ISHDataSource)
         InitializeComponent()
         m_ds = ds
     End Sub
@@ -21,11 +21,11 @@ Public Class EditBereich
         dgBereiche.AutoGenerateColumns = False
         dgBereiche.AllowUserToAddRows = False
         dgBereiche.AllowUserToOrderColumns = False
-        TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(dgBereiche, "colBereich", "Bereich", "Bereich", 100, 250, DataGridViewAutoSizeColumnsMode.Fill, False, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-        TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(dgBereiche, "colColorCode", "ColorCode", "ColorCode", 100, 250, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
-        TORTERIO.BLL.FMCommon.AddTextboxColumnToDG(dgBereiche, "colColor", "Farbe", "Color", 100, 80, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+        ISH.BLL.FMCommon.AddTextboxColumnToDG(dgBereiche, "colBereich", "Bereich", "Bereich", 100, 250, DataGridViewAutoSizeColumnsMode.Fill, False, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+        ISH.BLL.FMCommon.AddTextboxColumnToDG(dgBereiche, "colColorCode", "ColorCode", "ColorCode", 100, 250, DataGridViewAutoSizeColumnsMode.None, True, False, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
+        ISH.BLL.FMCommon.AddTextboxColumnToDG(dgBereiche, "colColor", "Farbe", "Color", 100, 80, DataGridViewAutoSizeColumnsMode.None, True, True, "", DataGridViewContentAlignment.MiddleLeft, Nothing)
 
-        TORTERIO.BLL.FMCommon.AddDeleteColumnToDG(Me.dgBereiche)
+        ISH.BLL.FMCommon.AddDeleteColumnToDG(Me.dgBereiche)
     End Sub
     Private Sub LoadDaten()
         Dim datebereich As DataTable
@@ -78,7 +78,7 @@ Public Class EditBereich
             MsgBox("Speichern erfolgreich", MsgBoxStyle.Information)
             cmdSave.Enabled = False
         Catch ex As Exception
-            TORTERIO.LogHandler.ShowError(GetType(TORTERIO.BLL.FBezugsgroessenAnzeige), "Fehler beim Speichern " & ex.Message, ex)
+            ISH.LogHandler.ShowError(GetType(ISH.BLL.FBezugsgroessenAnzeige), "Fehler beim Speichern " & ex.Message, ex)
         End Try
     End Sub
 
@@ -102,11 +102,11 @@ Public Class EditBereich
                     If dialogResult = MsgBoxResult.Yes Then
                         ' Deletion is refused while quantities are still assigned to this
                         ' category.
-                        If BezugDBLayer.CheckIfBereichHasBezugsgroessen(m_ds, m_dt(e.RowIndex).Item("ID")) = True Then
+                        If BezugDBLayer.CheckIfBereichHasBezugsgroessen(m_ds, m_dt.Rows(e.RowIndex).Item("ID")) = True Then
                             MsgBox("Der Bereich konnte nicht gelöscht werden da es zu jenem Zuweisungen gibt!", MsgBoxStyle.Information)
                             Exit Sub
                         Else
-                            BezugDBLayer.DeleteBereich(m_ds, m_dt(e.RowIndex).Item("ID"))
+                            BezugDBLayer.DeleteBereich(m_ds, m_dt.Rows(e.RowIndex).Item("ID"))
                             LoadDaten()
                         End If
                     End If

@@ -1,0 +1,48 @@
+' Stand-in for the host library's grid helpers (ISH.BLL.FMCommon): each adds a real column with the
+' given name, header, bound property, width, size mode and flags.
+Namespace ISH.BLL
+
+    Public Module FMCommon
+
+        Public Sub AddTextboxColumnToDG(dg As DataGridView, name As String, header As String, dataProperty As String, width As Integer, maxInputLength As Integer, autoSizeMode As DataGridViewAutoSizeColumnsMode, [readOnly] As Boolean, visible As Boolean, format As String, alignment As DataGridViewContentAlignment, style As DataGridViewCellStyle)
+            Dim col As New DataGridViewTextBoxColumn With {.MaxInputLength = maxInputLength}
+            If style IsNot Nothing Then
+                col.DefaultCellStyle = style
+            End If
+            AddColumn(dg, col, name, header, dataProperty, width, autoSizeMode, [readOnly], visible, format, alignment)
+        End Sub
+
+        Public Sub AddCheckboxColumnToDG(dg As DataGridView, name As String, header As String, dataProperty As String, width As Integer, autoSizeMode As DataGridViewAutoSizeColumnsMode, [readOnly] As Boolean, visible As Boolean, threeState As Boolean)
+            AddColumn(dg, New DataGridViewCheckBoxColumn With {.ThreeState = threeState}, name, header, dataProperty, width, autoSizeMode, [readOnly], visible, "", DataGridViewContentAlignment.MiddleCenter)
+        End Sub
+
+        Public Sub AddDatumColumnToDG(dg As DataGridView, name As String, header As String, dataProperty As String, width As Integer, autoSizeMode As DataGridViewAutoSizeColumnsMode, [readOnly] As Boolean, visible As Boolean, format As String, alignment As DataGridViewContentAlignment)
+            AddColumn(dg, New DataGridViewTextBoxColumn, name, header, dataProperty, width, autoSizeMode, [readOnly], visible, If(format = "", "d", format), alignment)
+        End Sub
+
+        ''' <summary>A button column named "colDelete"; the screens delete on its cell click.</summary>
+        Public Sub AddDeleteColumnToDG(dg As DataGridView)
+            Dim col As New DataGridViewButtonColumn With {.Text = "Löschen", .UseColumnTextForButtonValue = True}
+            AddColumn(dg, col, "colDelete", "", "", 70, DataGridViewAutoSizeColumnsMode.None, False, True, "", DataGridViewContentAlignment.MiddleCenter)
+        End Sub
+
+        Private Sub AddColumn(dg As DataGridView, col As DataGridViewColumn, name As String, header As String, dataProperty As String, width As Integer, autoSizeMode As DataGridViewAutoSizeColumnsMode, [readOnly] As Boolean, visible As Boolean, format As String, alignment As DataGridViewContentAlignment)
+            col.Name = name
+            col.HeaderText = header
+            col.DataPropertyName = dataProperty
+            col.Width = width
+            col.AutoSizeMode = CType(autoSizeMode, DataGridViewAutoSizeColumnMode)
+            col.ReadOnly = [readOnly]
+            col.Visible = visible
+            col.DefaultCellStyle.Format = format
+            col.DefaultCellStyle.Alignment = alignment
+            dg.Columns.Add(col)
+        End Sub
+
+    End Module
+
+    ''' <summary>The host's quantities screen; the plug-in names it only as a log source.</summary>
+    Public Class FBezugsgroessenAnzeige
+    End Class
+
+End Namespace
