@@ -688,6 +688,8 @@ Public Class DataQualityManagement
     Private Sub Speichern()
         Try
 
+            ' The grid's pending row edit is ended first, so an edited row counts as Modified.
+            dgBezugDaten.BindingContext(m_dtBezugEingabe).EndCurrentEdit()
             ' Only Modified rows are written; deletions go through the delete column instead.
             For Each drBezugEingabe As DataRow In m_dtBezugEingabe.Rows
                 If drBezugEingabe.RowState = DataRowState.Modified Then
