@@ -132,7 +132,10 @@ Public Module BezugDBLayer
         End Using
     End Sub
 
-    ''' <summary>Reads the result into a plain table, without keys or read-only columns, so the screens can edit it.</summary>
+    ''' <summary>
+    ''' Reads the result into a plain table, without keys or read-only columns, so the screens can
+    ''' edit it; its rows start Unchanged.
+    ''' </summary>
     Private Function Query(ds As ISHDataSource, sql As String, ParamArray values() As Object) As DataTable
         Dim dt As New DataTable
         Using cmd As DbCommand = CreateCommand(ds, sql, values), reader As DbDataReader = cmd.ExecuteReader()
@@ -145,6 +148,7 @@ Public Module BezugDBLayer
                 dt.Rows.Add(rowValues)
             End While
         End Using
+        dt.AcceptChanges()
         Return dt
     End Function
 

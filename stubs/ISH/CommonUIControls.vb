@@ -17,9 +17,9 @@ Namespace ISH.RKVView.CommonUIControls
         Private ReadOnly m_Table As String
         Private ReadOnly m_Column As String
         Private ReadOnly m_KeyColumn As String
-        Friend ReadOnly tbEintrag As New TextBox With {.Location = New Point(120, 12), .Width = 250}
-        Friend WithEvents cmdAdd As New Button With {.Location = New Point(380, 10), .Width = 90, .Text = "Hinzufügen"}
-        Friend WithEvents dgEintraege As New DataGridView With {.Location = New Point(12, 45), .Size = New Size(460, 300), .AutoGenerateColumns = False, .AllowUserToAddRows = False, .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right}
+        Public ReadOnly tbEintrag As New TextBox With {.Location = New Point(120, 12), .Width = 250}
+        Public WithEvents cmdAdd As New Button With {.Location = New Point(380, 10), .Width = 90, .Text = "Hinzufügen"}
+        Public WithEvents dgEintraege As New DataGridView With {.Location = New Point(12, 45), .Size = New Size(460, 300), .AutoGenerateColumns = False, .AllowUserToAddRows = False, .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right}
         Public Property WhereBedingungSQL As String = ""
         Public Property ZusatzFuerInsertStatements As New Dictionary(Of String, String)
 

@@ -29,7 +29,7 @@ Namespace ISH.RKVView.CommonUIControls.Tools
         Private ReadOnly m_Folder As String
         Friend WithEvents cbReports As New ComboBox With {.Location = New Point(12, 12), .Width = 250, .DropDownStyle = ComboBoxStyle.DropDownList}
         Friend ReadOnly lblParameter As New Label With {.Location = New Point(280, 15), .AutoSize = True}
-        Friend ReadOnly dgData As New DataGridView With {.Location = New Point(12, 45), .Size = New Size(760, 400), .ReadOnly = True, .AllowUserToAddRows = False, .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right}
+        Public ReadOnly dgData As New DataGridView With {.Location = New Point(12, 45), .Size = New Size(760, 400), .ReadOnly = True, .AllowUserToAddRows = False, .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right}
         Public Property Filter As FilterScope
         Public ReadOnly Property SQLParameters As New Dictionary(Of String, Object)
         Public Event UpdateReportDataSetEvent(sender As Object, e As UpdateReportDataSetEventArgs)
