@@ -70,7 +70,6 @@ Public Class EditBereich
             ' Only Modified rows are written, because inserts and deletes go straight to the data
             ' source. If a write fails partway, earlier rows are already stored and Save stays
             ' enabled.
-            dgBereiche.BindingContext(m_dt).EndCurrentEdit()
             For Each row As DataRow In m_dt.Rows
                 If row.RowState = DataRowState.Modified Then
                     BezugDBLayer.InsertUpdateBezuggroessenBereich(m_ds, row.Item("ID"), row.Item("Bereich"), row.Item("ColorCode"))

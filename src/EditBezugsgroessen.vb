@@ -63,7 +63,6 @@ Public Class EditBezugsgroessen
         Try
             ' Only name and remark are edited in the grid; inserts and deletes go straight to the
             ' data source.
-            dgBezugsgroessen.BindingContext(m_dt).EndCurrentEdit()
             For Each row As DataRow In m_dt.Rows
                 If row.RowState = DataRowState.Modified Then
                     BezugDBLayer.UpdateBezugsgroesse(m_ds, row.Item("AutoID"), row.Item("Bezugsgroesse"), row.Item("Anmerkung"))

@@ -66,6 +66,8 @@ Public Class DialogTests
                              dlg.cmbBereich.SelectedIndex = 1
                              dlg.cmdAddBezugsgroesse.PerformClick()
                              dlg.dgBezugsgroessen.Rows(0).Cells("colAnmerkung").Value = "Gas oder Fernwärme"
+                             ' as the grid commits the row when the user presses Enter
+                             dlg.BindingContext(dlg.dgBezugsgroessen.DataSource).EndCurrentEdit()
                              dlg.cmdSave.PerformClick()
                              dlg.cmdAbbrechen.PerformClick()
                          End Sub, Sub() s.Main.cmnuBezugsgroessenBearbeiten.PerformClick())

@@ -40,7 +40,7 @@ Friend NotInheritable Class Screen
         End If
     End Sub
 
-    Public Shared Sub Pump(Optional milliseconds As Integer = 100)
+    Public Sub Pump(Optional milliseconds As Integer = 100)
         Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
         Do
             Application.DoEvents()
