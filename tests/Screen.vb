@@ -5,7 +5,7 @@ Imports System.Reflection
 ''' <summary>
 ''' Opens the main screen as the host example does, over a fresh sample database, and answers the
 ''' modal dialogs it shows: message boxes with the queued answers (OK when none is queued), any
-''' other modal form through OnDialog.
+''' other modal form through the handler given to WithDialog.
 ''' </summary>
 Friend NotInheritable Class Screen
     Implements IDisposable
@@ -19,11 +19,11 @@ Friend NotInheritable Class Screen
     Private ReadOnly m_Database As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".db")
     Private ReadOnly m_Handled As New HashSet(Of Form)
     Private WithEvents m_Timer As New Timer With {.Interval = 50}
-    Private WithEvents m_DialogTimer As New Timer With {.Interval = 50}
+    Private WithEvents m_SecondTimer As New Timer With {.Interval = 50}
 
     Public Sub New(Optional readOnlyUser As Boolean = False)
         m_Timer.Start()
-        m_DialogTimer.Start()
+        m_SecondTimer.Start()
         Window = Host.Program.Start(m_Database, readOnlyUser)
         Window.Show()
         Main = CType(Window.Controls(0), DataQualityManagement)
@@ -70,7 +70,7 @@ Friend NotInheritable Class Screen
     End Sub
 
     ''' <summary>Both timers answer: while one runs a dialog's handler, the other answers what that opens.</summary>
-    Private Sub Answer(sender As Object, e As EventArgs) Handles m_Timer.Tick, m_DialogTimer.Tick
+    Private Sub Answer(sender As Object, e As EventArgs) Handles m_Timer.Tick, m_SecondTimer.Tick
         For Each frm As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not m_Handled.Contains(f)).ToList()
             m_Handled.Add(frm)
             If frm.GetType().Name = "MessageBoxForm" Then
@@ -90,10 +90,11 @@ Friend NotInheritable Class Screen
 
     Public Sub Dispose() Implements IDisposable.Dispose
         m_Timer.Stop()
-        m_DialogTimer.Stop()
+        m_SecondTimer.Stop()
         For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList()
             frm.Close()
         Next
         Window.Dispose()
+        File.Delete(m_Database)
     End Sub
 End Class
