@@ -6,9 +6,6 @@ Namespace ISH.BLL
 
         Public Sub AddTextboxColumnToDG(dg As DataGridView, name As String, header As String, dataProperty As String, width As Integer, maxInputLength As Integer, autoSizeMode As DataGridViewAutoSizeColumnsMode, [readOnly] As Boolean, visible As Boolean, format As String, alignment As DataGridViewContentAlignment, style As DataGridViewCellStyle)
             Dim col As New DataGridViewTextBoxColumn With {.MaxInputLength = maxInputLength}
-            If style IsNot Nothing Then
-                col.DefaultCellStyle = style
-            End If
             AddColumn(dg, col, name, header, dataProperty, width, autoSizeMode, [readOnly], visible, format, alignment)
         End Sub
 
