@@ -10,7 +10,8 @@ Namespace ISH.BLL
         End Sub
 
         Public Sub AddCheckboxColumnToDG(dg As DataGridView, name As String, header As String, dataProperty As String, width As Integer, autoSizeMode As DataGridViewAutoSizeColumnsMode, [readOnly] As Boolean, visible As Boolean, threeState As Boolean)
-            AddColumn(dg, New DataGridViewCheckBoxColumn With {.ThreeState = threeState}, name, header, dataProperty, width, autoSizeMode, [readOnly], visible, "", DataGridViewContentAlignment.MiddleCenter)
+            Dim col As New DataGridViewCheckBoxColumn With {.CellTemplate = New TextBooleanCheckBoxCell, .ThreeState = threeState}
+            AddColumn(dg, col, name, header, dataProperty, width, autoSizeMode, [readOnly], visible, "", DataGridViewContentAlignment.MiddleCenter)
         End Sub
 
         Public Sub AddDatumColumnToDG(dg As DataGridView, name As String, header As String, dataProperty As String, width As Integer, autoSizeMode As DataGridViewAutoSizeColumnsMode, [readOnly] As Boolean, visible As Boolean, format As String, alignment As DataGridViewContentAlignment)
@@ -37,6 +38,24 @@ Namespace ISH.BLL
         End Sub
 
     End Module
+
+    ''' <summary>
+    ''' A check box cell that reads the text values "True" and "False" of a text column as Boolean, as
+    ''' .NET's check box cell formats them; Mono's draws only Boolean or CheckState values.
+    ''' </summary>
+    Public Class TextBooleanCheckBoxCell
+        Inherits DataGridViewCheckBoxCell
+
+        Protected Overrides Function GetValue(rowIndex As Integer) As Object
+            Dim value As Object = MyBase.GetValue(rowIndex)
+            Dim flag As Boolean
+            If TypeOf value Is String AndAlso Boolean.TryParse(CStr(value), flag) Then
+                Return flag
+            End If
+            Return value
+        End Function
+
+    End Class
 
     ''' <summary>The host's quantities screen; the plug-in names it only as a log source.</summary>
     Public Class FBezugsgroessenAnzeige
