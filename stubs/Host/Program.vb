@@ -40,8 +40,11 @@ Public Module Program
                                     New LROOESecurityPolicy With {.AllowRead = True, .AllowWrite = Not readOnlyUser, .GroupLevel = 500})
         PlugInManager.ReportsPath = Path.Combine(baseDir, "Reports")
 
-        Dim window As New Form With {.Text = plugIn.GetCustomAttribute(Of PlugInInfoAttribute).Caption, .ClientSize = New Size(1389, 811)}
-        window.Controls.Add(New DataQualityManagement With {.Dock = DockStyle.Fill})
+        ' The window takes the screen's size after its font scaling, so its anchored controls keep their places.
+        Dim mainScreen As New DataQualityManagement
+        Dim window As New Form With {.Text = plugIn.GetCustomAttribute(Of PlugInInfoAttribute).Caption, .ClientSize = mainScreen.Size}
+        mainScreen.Dock = DockStyle.Fill
+        window.Controls.Add(mainScreen)
         Return window
     End Function
 
