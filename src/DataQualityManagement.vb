@@ -274,8 +274,10 @@ Public Class DataQualityManagement
                             End If
                         Else
                             ' A single assignment shows its ShowValue column rather than
-                            ' Eingabewert.
-                            drNewRow.Item("BEZG_" & intBezugID) = drBezugsgroessenZuweisung(0).Item("ShowValue")
+                            ' Eingabewert, in the value column that only text and boolean have.
+                            If m_dtMatrixTable.Columns.Contains("BEZG_" & intBezugID) Then
+                                drNewRow.Item("BEZG_" & intBezugID) = drBezugsgroessenZuweisung(0).Item("ShowValue")
+                            End If
                         End If
                     Else
                         If drBezugsgroessen("Typ").ToString.ToLower = "text" Then
@@ -460,7 +462,11 @@ Public Class DataQualityManagement
                             Speichern()
 
                             LoadBezugsgroessenByBereich()
-                            dgMatrix.CurrentCell = dgMatrix.Rows(m_selectedRowID).Cells(m_SelectedColumnID)
+                            ' The rebuild moves the current cell; the clicked cell is made current
+                            ' again, as the input kind below is read from it.
+                            If e.RowIndex >= 0 Then
+                                dgMatrix.CurrentCell = dgMatrix.Rows(e.RowIndex).Cells(e.ColumnIndex)
+                            End If
                             blnChangesSaved = True
                         End If
                     End If
@@ -623,11 +629,12 @@ Public Class DataQualityManagement
             'Eingabedatum umsetzten eine tagsüber
             Dim dtLastBezugEingabe As DataTable = BezugDBLayer.GetLastActiveBezugEingabe(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, CInt(m_MatrixSelectedCellBezugID))
             If dtLastBezugEingabe IsNot Nothing Then
-                If dtLastBezugEingabe.Rows.Count > 0 Then
+                If dtLastBezugEingabe.Rows.Count > 0 AndAlso Not (tbEingabewert.Visible AndAlso tbEingabewert.Text.ToString = "") Then
                     Dim drLastBezugEingabe As DataRow = dtLastBezugEingabe.AsEnumerable()(0)
                     ' Closes the last active assignment on the day before the new one starts, so
                     ' the two periods do not overlap. Example: a new valid-from of day 10 makes
-                    ' the previous assignment end on day 9.
+                    ' the previous assignment end on day 9. A refused empty text value closes
+                    ' nothing.
                     drLastBezugEingabe("DateTo") = dtpGueltigVon.Value.AddDays(-1)
                     BezugDBLayer.UpdateBezugsgroessenZuweisungen(m_ds, drLastBezugEingabe)
                 End If
@@ -715,15 +722,16 @@ Public Class DataQualityManagement
     Private Sub dtpMatrixVon_ValueChanged(sender As Object, e As EventArgs) Handles dtpMatrixVon.ValueChanged
         LoadBezugsgroessenByBereich()
         ' m_SelectedColumnID is 0 until a cell has been clicked. The selection is restored only
-        ' once a column after the first has been chosen.
-        If m_SelectedColumnID > 0 Then
+        ' once a column after the first has been chosen, and only while that cell, not a header,
+        ' is still in the rebuilt grid.
+        If m_SelectedColumnID > 0 AndAlso m_selectedRowID >= 0 AndAlso m_selectedRowID < dgMatrix.RowCount AndAlso m_SelectedColumnID < dgMatrix.ColumnCount Then
             dgMatrix.CurrentCell = dgMatrix.Rows(m_selectedRowID).Cells(m_SelectedColumnID)
         End If
 
     End Sub
     Private Sub dtpMatrixBis_ValueChanged(sender As Object, e As EventArgs) Handles dtpMatrixBis.ValueChanged
         LoadBezugsgroessenByBereich()
-        If m_SelectedColumnID > 0 Then
+        If m_SelectedColumnID > 0 AndAlso m_selectedRowID >= 0 AndAlso m_selectedRowID < dgMatrix.RowCount AndAlso m_SelectedColumnID < dgMatrix.ColumnCount Then
             dgMatrix.CurrentCell = dgMatrix.Rows(m_selectedRowID).Cells(m_SelectedColumnID)
         End If
     End Sub

@@ -37,6 +37,12 @@ Public Class AssignmentTests
             s.Pump()
             Assert.Equal({"Eingabewert kann bei der Zuweisung nicht leer sein!"}, s.Messages)
             Assert.Equal(0, s.Query("select * from T_BEZUGSGROESSEN_ZUWEISUNGEN where LIEGID = '12' and OBJID = '007'").Rows.Count)
+
+            ' nor does the refusal end the object's open assignment
+            s.Click(s.Main.dgMatrix, 1, "colBEZG_3")
+            s.Main.btnAddBezugEingabe.PerformClick()
+            s.Pump()
+            Assert.True(IsDBNull(s.Query("select DateTo from T_BEZUGSGROESSEN_ZUWEISUNGEN where LIEGID = '12' and OBJID = '004' and BezugsRefID = 3").Rows(0)(0)))
         End Using
     End Sub
 
@@ -68,8 +74,10 @@ Public Class AssignmentTests
             m.dgBezugDaten.Rows(0).Cells("colEingabe").Value = "Pellets"
             m.dgBezugDaten.EndEdit()
             s.Answers.Enqueue(DialogResult.Yes)
-            s.Click(m.dgMatrix, 0, "colBEZG_1")
+            s.Click(m.dgMatrix, 0, "colBEZG_4")
             Assert.Equal("Wollen Sie die Änderungen speichern?", s.Messages(1))
+            Assert.True(m.chkEingabewert.Visible)
+            Assert.Equal("colBEZG_4", m.dgMatrix.CurrentCell.OwningColumn.Name)
             Assert.Equal("Pellets", s.Query("select Eingabewert from T_BEZUGSGROESSEN_ZUWEISUNGEN where LIEGID = '13' and OBJID = '001'").Rows(0)(0))
             Assert.Equal("Pellets", s.Cell("13/001", "colBEZG_1").Value)
         End Using

@@ -19,8 +19,13 @@ Public Class MainScreenTests
     <Fact>
     Public Sub ChoosingAnAreaKeepsItsQuantitiesColoursHeadersAndLoadsReportFunctions()
         Using s As New Screen()
+            ' a quantity of another type, with one assignment, gets no value column
+            s.Query("insert into T_BEZUGSGROESSEN (AutoID, Bezugsgroesse, Typ, BereichID) values (6, 'Stockwerke', 'Zahl', 1); " &
+                    "insert into T_BEZUGSGROESSEN_ZUWEISUNGEN (LIEGID, OBJID, BezugsRefID, Eingabewert, DateFrom) values ('12', '000', 6, '3', '2000-01-01')")
             s.Main.cmbBereich.SelectedIndex = 1
             s.Pump()
+            Assert.Empty(s.Messages)
+            Assert.Equal(6, s.Rows().Count)
             Dim values = s.Main.dgMatrix.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Name.StartsWith("colBEZG_")).ToList()
             Assert.Equal({"Heizungsart", "Aufzug"}, values.Select(Function(c) c.HeaderText))
             Assert.Equal(Color.FromArgb(-5383962), values(0).HeaderCell.Style.BackColor)
@@ -40,6 +45,9 @@ Public Class MainScreenTests
             Dim formatted = unassigned.FormattedValue
             Assert.Equal(Color.FromArgb(237, 237, 237), unassigned.Style.BackColor)
 
+            ' after a click on a column header, which .NET's grid reports as a cell click in row -1
+            GetType(DataQualityManagement).GetMethod("dgMatrix_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(s.Main, {s.Main.dgMatrix, New DataGridViewCellEventArgs(s.Main.dgMatrix.Columns("colBEZG_1").Index, -1)})
             s.Main.btnPrevYear.PerformClick()
             s.Pump()
             Assert.Equal(New Date(Date.Now.Year - 1, 1, 1), s.Main.dtpMatrixVon.Value.Date)
