@@ -737,16 +737,15 @@ Public Class DataQualityManagement
     End Sub
 
     Private Sub btnPrevYear_Click(sender As Object, e As EventArgs) Handles btnPrevYear.Click
-        ' Shifts by 365 days rather than by a calendar year, so a range spanning 29 February ends
-        ' up one day off the year bounds. Each assignment fires ValueChanged, so the matrix is
-        ' rebuilt twice.
-        dtpMatrixVon.Value = dtpMatrixVon.Value.Add(New TimeSpan(-365, 0, 0, 0))
-        dtpMatrixBis.Value = dtpMatrixBis.Value.Add(New TimeSpan(-365, 0, 0, 0))
+        ' Shifts by a calendar year, so a range of a whole year stays one across 29 February. Each
+        ' assignment fires ValueChanged, so the matrix is rebuilt twice.
+        dtpMatrixVon.Value = dtpMatrixVon.Value.AddYears(-1)
+        dtpMatrixBis.Value = dtpMatrixBis.Value.AddYears(-1)
     End Sub
 
     Private Sub btnNextYear_Click(sender As Object, e As EventArgs) Handles btnNextYear.Click
-        dtpMatrixVon.Value = dtpMatrixVon.Value.Add(New TimeSpan(365, 0, 0, 0))
-        dtpMatrixBis.Value = dtpMatrixBis.Value.Add(New TimeSpan(365, 0, 0, 0))
+        dtpMatrixVon.Value = dtpMatrixVon.Value.AddYears(1)
+        dtpMatrixBis.Value = dtpMatrixBis.Value.AddYears(1)
     End Sub
 
     Private Sub btnCurrentYear_Click(sender As Object, e As EventArgs) Handles btnCurrentYear.Click
@@ -909,6 +908,7 @@ Public Class DataQualityManagement
                 MsgBox("Es wurde kein Bezug festgelegt", MsgBoxStyle.Information)
             End If
         Catch ex As Exception
+            LogHandler.ShowError(GetType(DataQualityManagement), "Fehler beim Öffnen des Berichts " & ex.Message, ex)
         End Try
 
 

@@ -72,6 +72,7 @@ Partial Class EditBereich
         Me.dgBereiche.AllowUserToDeleteRows = False
         Me.dgBereiche.AllowUserToOrderColumns = True
         DataGridViewCellStyle7.BackColor = System.Drawing.Color.FromArgb(CType(CType(253, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(223, Byte), Integer))
+        Me.dgBereiche.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle7
         Me.dgBereiche.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -84,6 +85,7 @@ Partial Class EditBereich
         DataGridViewCellStyle8.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle8.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle8.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
+        Me.dgBereiche.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle8
         Me.dgBereiche.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgBereiche.DefaultCellBehavior = CType(4, ISH.ADGV.ADGVColumnHeaderCellBehavior)
         Me.dgBereiche.DefaultDateTimeGrouping = CType(6, ISH.ADGV.ADGVFilterMenuDateTimeGrouping)
