@@ -21,7 +21,7 @@ Public Module BezugDBLayer
     End Function
 
     ''' <summary>Inserts the area when id is -1, else updates the area with that id.</summary>
-    Public Sub InsertUpdateBezuggroessenBereich(ds As ISHDataSource, id As Integer, bereich As String, colorCode As Integer)
+    Public Sub InsertUpdateBezugsgroessenBereich(ds As ISHDataSource, id As Integer, bereich As String, colorCode As Integer)
         If id = -1 Then
             Execute(ds, "insert into T_BEZUGSGROESSEN_BEREICHE (Bereich, ColorCode) values (@p0, @p1)", bereich, colorCode)
         Else
@@ -72,7 +72,7 @@ Public Module BezugDBLayer
         Return Query(ds, ZuweisungSelect & "where z.BezugsRefID = @p0 and z.LIEGID = @p1 and z.OBJID = @p2 and z.DateTo is null order by z.DateFrom desc", bezugID, liegID, objID)
     End Function
 
-    Public Sub InsertBezungsgroessenZuweisungen(ds As ISHDataSource, liegID As String, objID As String, bezugID As Integer, eingabewert As String, anmerkung As String, gueltigVon As Date)
+    Public Sub InsertBezugsgroessenZuweisungen(ds As ISHDataSource, liegID As String, objID As String, bezugID As Integer, eingabewert As String, anmerkung As String, gueltigVon As Date)
         Execute(ds, "insert into T_BEZUGSGROESSEN_ZUWEISUNGEN (LIEGID, OBJID, BezugsRefID, Eingabewert, Anmerkung, DateFrom) values (@p0, @p1, @p2, @p3, @p4, @p5)",
                 liegID, objID, bezugID, eingabewert, anmerkung, Day(gueltigVon))
     End Sub
@@ -82,7 +82,7 @@ Public Module BezugDBLayer
                 row("Eingabewert"), row("Anmerkung"), Day(row("DateFrom")), Day(row("DateTo")), row("Autoid"))
     End Sub
 
-    Public Sub DelteBezugsgroesseZuweisung(ds As ISHDataSource, autoid As Integer)
+    Public Sub DeleteBezugsgroesseZuweisung(ds As ISHDataSource, autoid As Integer)
         Execute(ds, "delete from T_BEZUGSGROESSEN_ZUWEISUNGEN where Autoid = @p0", autoid)
     End Sub
 

@@ -69,7 +69,7 @@ Partial Class DataQualityManagement
         Me.btnNextYear = New System.Windows.Forms.Button()
         Me.btnCurrentYear = New System.Windows.Forms.Button()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
-        Me.chkBolleanFilter = New System.Windows.Forms.CheckBox()
+        Me.chkBooleanFilter = New System.Windows.Forms.CheckBox()
         Me.cbBooleanColumns = New System.Windows.Forms.ComboBox()
         Me.rbOnlyValues = New System.Windows.Forms.RadioButton()
         Me.rbOnlyWithoutValues = New System.Windows.Forms.RadioButton()
@@ -511,15 +511,15 @@ Partial Class DataQualityManagement
         'ToolTip1
         '
         '
-        'chkBolleanFilter
+        'chkBooleanFilter
         '
-        Me.chkBolleanFilter.AutoSize = True
-        Me.chkBolleanFilter.Location = New System.Drawing.Point(453, 58)
-        Me.chkBolleanFilter.Name = "chkBolleanFilter"
-        Me.chkBolleanFilter.Size = New System.Drawing.Size(48, 17)
-        Me.chkBolleanFilter.TabIndex = 202
-        Me.chkBolleanFilter.Text = "Filter"
-        Me.chkBolleanFilter.UseVisualStyleBackColor = True
+        Me.chkBooleanFilter.AutoSize = True
+        Me.chkBooleanFilter.Location = New System.Drawing.Point(453, 58)
+        Me.chkBooleanFilter.Name = "chkBooleanFilter"
+        Me.chkBooleanFilter.Size = New System.Drawing.Size(48, 17)
+        Me.chkBooleanFilter.TabIndex = 202
+        Me.chkBooleanFilter.Text = "Filter"
+        Me.chkBooleanFilter.UseVisualStyleBackColor = True
         '
         'cbBooleanColumns
         '
@@ -590,7 +590,7 @@ Partial Class DataQualityManagement
         Me.Controls.Add(Me.cmdReport)
         Me.Controls.Add(Me.FlowLayoutPanel3)
         Me.Controls.Add(Me.cbBooleanColumns)
-        Me.Controls.Add(Me.chkBolleanFilter)
+        Me.Controls.Add(Me.chkBooleanFilter)
         Me.Controls.Add(Me.btnCurrentYear)
         Me.Controls.Add(Me.btnNextYear)
         Me.Controls.Add(Me.btnPrevYear)
@@ -662,7 +662,7 @@ Partial Class DataQualityManagement
     Friend WithEvents btnCurrentYear As System.Windows.Forms.Button
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents cmnuSchlagwoerterDefinieren As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents chkBolleanFilter As System.Windows.Forms.CheckBox
+    Friend WithEvents chkBooleanFilter As System.Windows.Forms.CheckBox
     Friend WithEvents cbBooleanColumns As System.Windows.Forms.ComboBox
     Friend WithEvents rbOnlyValues As System.Windows.Forms.RadioButton
     Friend WithEvents rbOnlyWithoutValues As System.Windows.Forms.RadioButton

@@ -34,8 +34,8 @@ Public Class DataQualityManagement
     ''' Grid indices of the last clicked matrix cell, used to restore the selection after each
     ''' rebuild; both start at 0.
     ''' </summary>
-    Private m_SelectedColumnID As Integer
-    Private m_selectedRowID As Integer
+    Private m_SelectedColumnIndex As Integer
+    Private m_SelectedRowIndex As Integer
     Private m_BlockCellFormatting As Boolean = False
     Private m_BlockComboChangeEvent As Boolean = False
     Private editControls As New List(Of Control)
@@ -87,12 +87,12 @@ Public Class DataQualityManagement
         If XMLProject.ActiveProject IsNot Nothing AndAlso XMLProject.ActiveProject.GetDataSource(My.Settings.DataSource) IsNot Nothing Then
             ' the names of the datasource in the user.config file (DataSource from My.Settings)
             ' and in the project file must match
-            editControls.ForEach(Sub(cmb) cmb.Enabled = False)
+            editControls.ForEach(Sub(ctl) ctl.Enabled = False)
             m_ds = XMLProject.ActiveProject.GetDataSource(My.Settings.DataSource)
 
             Return True
         Else
-            editControls.ForEach(Sub(cmb) cmb.Enabled = False)
+            editControls.ForEach(Sub(ctl) ctl.Enabled = False)
             Return False
         End If
     End Function
@@ -103,7 +103,7 @@ Public Class DataQualityManagement
         ' Controls follow the write permission only at group level 500 or below; otherwise they
         ' stay disabled from CheckDataSource.
         If m_SecPolicy.GroupLevel <= 500 Then
-            editControls.ForEach(Sub(cmb) cmb.Enabled = AllowWrite)
+            editControls.ForEach(Sub(ctl) ctl.Enabled = AllowWrite)
         End If
     End Sub
 
@@ -126,7 +126,7 @@ Public Class DataQualityManagement
 
         cmdSave.Enabled = False
 
-        LoadStrukturddgBezugDaten()
+        LoadStrukturdgBezugDaten()
         LoadBooleanComboBox()
         ' Binding cmbBereich fires cmbBereich_SelectedValueChanged. That handler sets
         ' m_SelectedBereichID and reloads the boolean list; the matrix build is skipped there
@@ -215,7 +215,7 @@ Public Class DataQualityManagement
 
         ' Needs cbBooleanColumns to be bound already, because SelectedItem("Autoid") is read. Its
         ' first entry, "Alle BooleanSpalten", carries "-1".
-        Dim dtLiegenschaften As DataTable = BezugDBLayer.GetAlleLiegenschaften(m_ds, m_dtBezugsgroessenZuweisung, chkBolleanFilter.Checked, cbBooleanColumns.SelectedItem("Autoid").ToString)
+        Dim dtLiegenschaften As DataTable = BezugDBLayer.GetAlleLiegenschaften(m_ds, m_dtBezugsgroessenZuweisung, chkBooleanFilter.Checked, cbBooleanColumns.SelectedItem("Autoid").ToString)
         For Each drLiegenschaft As DataRow In dtLiegenschaften.Rows
             Dim drNewRow As DataRow
             drNewRow = m_dtMatrixTable.NewRow
@@ -293,11 +293,11 @@ Public Class DataQualityManagement
             ' The filter decides by boolHasValues, which is True when any Bezugsgroesse has at
             ' least one assignment for this LiegID/ObjID in the range. With the filter off, every
             ' row is kept.
-            If chkBolleanFilter.Checked AndAlso rbOnlyValues.Checked AndAlso boolHasValues Then
+            If chkBooleanFilter.Checked AndAlso rbOnlyValues.Checked AndAlso boolHasValues Then
                 m_dtMatrixTable.Rows.Add(drNewRow)
-            ElseIf chkBolleanFilter.Checked AndAlso rbOnlyWithoutValues.Checked AndAlso boolHasValues = False Then
+            ElseIf chkBooleanFilter.Checked AndAlso rbOnlyWithoutValues.Checked AndAlso boolHasValues = False Then
                 m_dtMatrixTable.Rows.Add(drNewRow)
-            ElseIf chkBolleanFilter.Checked = False Then
+            ElseIf chkBooleanFilter.Checked = False Then
                 m_dtMatrixTable.Rows.Add(drNewRow)
             End If
 
@@ -343,7 +343,7 @@ Public Class DataQualityManagement
     ''' The input column follows m_IsCheckBoxCell or m_IsTextBoxCell from the last matrix click.
     ''' While both are False, as on load, the grid has no input column.
     ''' </summary>
-    Private Sub LoadStrukturddgBezugDaten()
+    Private Sub LoadStrukturdgBezugDaten()
         If dgBezugDaten IsNot Nothing Then
             dgBezugDaten.DataSource = Nothing
             dgBezugDaten.Columns.Clear()
@@ -426,7 +426,7 @@ Public Class DataQualityManagement
         Speichern()
 
         LoadBezugsgroessenByBereich()
-        dgMatrix.CurrentCell = dgMatrix.Rows(m_selectedRowID).Cells(m_SelectedColumnID)
+        dgMatrix.CurrentCell = dgMatrix.Rows(m_SelectedRowIndex).Cells(m_SelectedColumnIndex)
     End Sub
     Private Sub LoadBezugsgroessenZuweisungen()
         If m_dtBezugsgroessenZuweisung IsNot Nothing Then
@@ -434,7 +434,7 @@ Public Class DataQualityManagement
         End If
         ' Also reads cbBooleanColumns.SelectedItem, so the boolean list must be bound before this
         ' runs.
-        m_dtBezugsgroessenZuweisung = BezugDBLayer.GetBezugsgroessenZuweisungenbyBereichAndGueltigkeit(m_ds, m_SelectedBereichID, dtpMatrixVon.Value, dtpMatrixBis.Value, chkBolleanFilter.Checked, cbBooleanColumns.SelectedItem("Autoid").ToString)
+        m_dtBezugsgroessenZuweisung = BezugDBLayer.GetBezugsgroessenZuweisungenbyBereichAndGueltigkeit(m_ds, m_SelectedBereichID, dtpMatrixVon.Value, dtpMatrixBis.Value, chkBooleanFilter.Checked, cbBooleanColumns.SelectedItem("Autoid").ToString)
     End Sub
 
     Private Sub dgMatrix_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgMatrix.CellContentClick
@@ -455,7 +455,7 @@ Public Class DataQualityManagement
             ' Moving to another cell with pending detail edits asks whether to save. Without write
             ' permission, or on No, the edits are dropped: cmdSave is disabled and the detail grid
             ' is rebuilt below.
-            If e.RowIndex <> m_selectedRowID OrElse e.ColumnIndex <> m_SelectedColumnID Then
+            If e.RowIndex <> m_SelectedRowIndex OrElse e.ColumnIndex <> m_SelectedColumnIndex Then
                 If cmdSave.Enabled Then
                     If m_SecPolicy.AllowWrite Then
                         If MsgBox("Wollen Sie die Änderungen speichern?", vbYesNo + vbInformation) = vbYes Then
@@ -483,7 +483,7 @@ Public Class DataQualityManagement
             If e.RowIndex >= 0 AndAlso e.ColumnIndex >= 7 Then
                 ' Clicking the already selected cell again does not reload the detail grid, unless
                 ' its changes were just saved and the matrix rebuilt.
-                If e.RowIndex <> m_selectedRowID OrElse e.ColumnIndex <> m_SelectedColumnID OrElse blnChangesSaved Then
+                If e.RowIndex <> m_SelectedRowIndex OrElse e.ColumnIndex <> m_SelectedColumnIndex OrElse blnChangesSaved Then
                     Dim drv As DataRowView
 
                     drv = CType(dgMatrix.Rows(e.RowIndex).DataBoundItem, DataRowView)
@@ -504,8 +504,8 @@ Public Class DataQualityManagement
                     m_MatrixSelectedCellLiegID = drv.Item("liegid").ToString
                     m_MatrixSelectedCellObjID = drv.Item("objid").ToString
 
-                    m_selectedRowID = e.RowIndex
-                    m_SelectedColumnID = e.ColumnIndex
+                    m_SelectedRowIndex = e.RowIndex
+                    m_SelectedColumnIndex = e.ColumnIndex
 
                     If m_SecPolicy.AllowWrite Then
                         tbEingabewert.Enabled = True
@@ -547,7 +547,7 @@ Public Class DataQualityManagement
                     End If
                     ' The flags set above decide the kind of input column, so they must be set
                     ' before the detail grid is rebuilt.
-                    LoadStrukturddgBezugDaten()
+                    LoadStrukturdgBezugDaten()
                     LoadBezugEingabeDaten()
                 End If
             Else
@@ -561,9 +561,9 @@ Public Class DataQualityManagement
                 ' nothing can be added to the previous cell.
                 m_MatrixSelectedCellLiegID = ""
                 m_MatrixSelectedCellObjID = ""
-                LoadStrukturddgBezugDaten()
-                m_selectedRowID = e.RowIndex
-                m_SelectedColumnID = e.ColumnIndex
+                LoadStrukturdgBezugDaten()
+                m_SelectedRowIndex = e.RowIndex
+                m_SelectedColumnIndex = e.ColumnIndex
 
 
             End If
@@ -642,7 +642,7 @@ Public Class DataQualityManagement
 
             If tbEingabewert.Visible Then
                 If tbEingabewert.Text.ToString <> "" AndAlso m_MatrixSelectedCellLiegID <> "" AndAlso m_MatrixSelectedCellBezugID <> "" Then
-                    BezugDBLayer.InsertBezungsgroessenZuweisungen(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, m_MatrixSelectedCellBezugID, tbEingabewert.Text.ToString, tbAnmerkung.Text.ToString, dtpGueltigVon.Value)
+                    BezugDBLayer.InsertBezugsgroessenZuweisungen(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, m_MatrixSelectedCellBezugID, tbEingabewert.Text.ToString, tbAnmerkung.Text.ToString, dtpGueltigVon.Value)
                     LoadBezugEingabeDaten()
                     strBezugValue = tbEingabewert.Text.ToString
                 Else
@@ -651,7 +651,7 @@ Public Class DataQualityManagement
                 End If
             ElseIf chkEingabewert.Visible Then
                 If m_MatrixSelectedCellLiegID <> "" AndAlso m_MatrixSelectedCellBezugID <> "" Then
-                    BezugDBLayer.InsertBezungsgroessenZuweisungen(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, m_MatrixSelectedCellBezugID, chkEingabewert.Checked.ToString, tbAnmerkung.Text.ToString, dtpGueltigVon.Value)
+                    BezugDBLayer.InsertBezugsgroessenZuweisungen(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, m_MatrixSelectedCellBezugID, chkEingabewert.Checked.ToString, tbAnmerkung.Text.ToString, dtpGueltigVon.Value)
                     LoadBezugEingabeDaten()
                     strBezugValue = chkEingabewert.Checked.ToString
                 Else
@@ -675,7 +675,7 @@ Public Class DataQualityManagement
             LoadBezugsgroessenByBereich()
             ' LoadBezugsgroessenByBereich rebuilds all rows, so the selection is restored from the
             ' stored indices. This assumes the row order is the same after the reload.
-            dgMatrix.CurrentCell = dgMatrix.Rows(m_selectedRowID).Cells(m_SelectedColumnID)
+            dgMatrix.CurrentCell = dgMatrix.Rows(m_SelectedRowIndex).Cells(m_SelectedColumnIndex)
         Catch ex As Exception
             LogHandler.ShowError(GetType(DataQualityManagement), "Fehler bei der Bezugsgrößenzuweisung " & ex.Message, ex)
 
@@ -721,18 +721,18 @@ Public Class DataQualityManagement
 
     Private Sub dtpMatrixVon_ValueChanged(sender As Object, e As EventArgs) Handles dtpMatrixVon.ValueChanged
         LoadBezugsgroessenByBereich()
-        ' m_SelectedColumnID is 0 until a cell has been clicked. The selection is restored only
+        ' m_SelectedColumnIndex is 0 until a cell has been clicked. The selection is restored only
         ' once a column after the first has been chosen, and only while that cell, not a header,
         ' is still in the rebuilt grid.
-        If m_SelectedColumnID > 0 AndAlso m_selectedRowID >= 0 AndAlso m_selectedRowID < dgMatrix.RowCount AndAlso m_SelectedColumnID < dgMatrix.ColumnCount Then
-            dgMatrix.CurrentCell = dgMatrix.Rows(m_selectedRowID).Cells(m_SelectedColumnID)
+        If m_SelectedColumnIndex > 0 AndAlso m_SelectedRowIndex >= 0 AndAlso m_SelectedRowIndex < dgMatrix.RowCount AndAlso m_SelectedColumnIndex < dgMatrix.ColumnCount Then
+            dgMatrix.CurrentCell = dgMatrix.Rows(m_SelectedRowIndex).Cells(m_SelectedColumnIndex)
         End If
 
     End Sub
     Private Sub dtpMatrixBis_ValueChanged(sender As Object, e As EventArgs) Handles dtpMatrixBis.ValueChanged
         LoadBezugsgroessenByBereich()
-        If m_SelectedColumnID > 0 AndAlso m_selectedRowID >= 0 AndAlso m_selectedRowID < dgMatrix.RowCount AndAlso m_SelectedColumnID < dgMatrix.ColumnCount Then
-            dgMatrix.CurrentCell = dgMatrix.Rows(m_selectedRowID).Cells(m_SelectedColumnID)
+        If m_SelectedColumnIndex > 0 AndAlso m_SelectedRowIndex >= 0 AndAlso m_SelectedRowIndex < dgMatrix.RowCount AndAlso m_SelectedColumnIndex < dgMatrix.ColumnCount Then
+            dgMatrix.CurrentCell = dgMatrix.Rows(m_SelectedRowIndex).Cells(m_SelectedColumnIndex)
         End If
     End Sub
 
@@ -765,12 +765,12 @@ Public Class DataQualityManagement
                         ' Maps the grid row to the table row by position, then deletes that
                         ' assignment by its Autoid.
                         Dim intAutoID As Integer = CInt(m_dtBezugEingabe.AsEnumerable.ElementAtOrDefault(e.RowIndex)("Autoid"))
-                        BezugDBLayer.DelteBezugsgroesseZuweisung(m_ds, intAutoID)
+                        BezugDBLayer.DeleteBezugsgroesseZuweisung(m_ds, intAutoID)
                         ' The matrix is rebuilt first, then the detail grid, and then the
                         ' selection is restored.
                         LoadBezugsgroessenByBereich()
                         LoadBezugEingabeDaten()
-                        dgMatrix.CurrentCell = dgMatrix.Rows(m_selectedRowID).Cells(m_SelectedColumnID)
+                        dgMatrix.CurrentCell = dgMatrix.Rows(m_SelectedRowIndex).Cells(m_SelectedColumnIndex)
                     End If
                 End If
 
@@ -803,7 +803,7 @@ Public Class DataQualityManagement
         End Try
     End Sub
 
-    Private Sub chkBolleanFilter_CheckedChanged(sender As Object, e As EventArgs) Handles chkBolleanFilter.CheckedChanged
+    Private Sub chkBooleanFilter_CheckedChanged(sender As Object, e As EventArgs) Handles chkBooleanFilter.CheckedChanged
         Try
             SetFilter()
         Catch ex As Exception
@@ -838,7 +838,7 @@ Public Class DataQualityManagement
     End Sub
 
     Private Sub cbBooleanColumns_SelectedValueChanged(sender As Object, e As EventArgs) Handles cbBooleanColumns.SelectedValueChanged
-        If chkBolleanFilter.Checked Then
+        If chkBooleanFilter.Checked Then
             SetFilter()
         End If
 
@@ -940,7 +940,7 @@ Public Class DataQualityManagement
         End If
     End Sub
 
-    Private Sub cmnuSelectAllAlle_Click(sender As Object, e As EventArgs) Handles cmnuSelectAll.Click
+    Private Sub cmnuSelectAll_Click(sender As Object, e As EventArgs) Handles cmnuSelectAll.Click
         Try
             ' Only rows present in the grid are ticked.
             For Each row As DataGridViewRow In dgMatrix.Rows

@@ -28,12 +28,12 @@ Public Class EditBereich
         ISH.BLL.FMCommon.AddDeleteColumnToDG(Me.dgBereiche)
     End Sub
     Private Sub LoadDaten()
-        Dim datebereich As DataTable
+        Dim dtBereiche As DataTable
         ' If nothing is returned, the previous table and grid binding stay in place.
-        datebereich = BezugDBLayer.GetAllBezugsgroessenBereiche(m_ds)
-        If datebereich IsNot Nothing Then
-            m_dt = datebereich
-            dgBereiche.DataSource = datebereich
+        dtBereiche = BezugDBLayer.GetAllBezugsgroessenBereiche(m_ds)
+        If dtBereiche IsNot Nothing Then
+            m_dt = dtBereiche
+            dgBereiche.DataSource = dtBereiche
         End If
         For Each row As DataGridViewRow In dgBereiche.Rows
             Dim myview As DataRowView = row.DataBoundItem
@@ -53,7 +53,7 @@ Public Class EditBereich
             End If
             ' A new category starts with ColorCode 0, which Color.FromArgb turns into fully
             ' transparent black. Reloading afterwards makes the new row appear and rebinds m_dt.
-            BezugDBLayer.InsertUpdateBezuggroessenBereich(m_ds, -1, tbBereich.Text.ToString, 0)
+            BezugDBLayer.InsertUpdateBezugsgroessenBereich(m_ds, -1, tbBereich.Text.ToString, 0)
             tbBereich.Clear()
             LoadDaten()
         Else
@@ -72,7 +72,7 @@ Public Class EditBereich
             ' enabled.
             For Each row As DataRow In m_dt.Rows
                 If row.RowState = DataRowState.Modified Then
-                    BezugDBLayer.InsertUpdateBezuggroessenBereich(m_ds, row.Item("ID"), row.Item("Bereich"), row.Item("ColorCode"))
+                    BezugDBLayer.InsertUpdateBezugsgroessenBereich(m_ds, row.Item("ID"), row.Item("Bereich"), row.Item("ColorCode"))
                 End If
             Next
             MsgBox("Speichern erfolgreich", MsgBoxStyle.Information)

@@ -67,7 +67,7 @@ Public Class MainScreenTests
     <Fact>
     Public Sub BooleanFilterKeepsObjectsWithOrWithoutAnAssignment()
         Using s As New Screen()
-            s.Main.chkBolleanFilter.Checked = True
+            s.Main.chkBooleanFilter.Checked = True
             s.Pump()
             Assert.Equal({"12/000", "12/004", "13/000"}, s.Rows())
             s.Main.cbBooleanColumns.SelectedIndex = 2
