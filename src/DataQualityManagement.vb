@@ -98,8 +98,7 @@ Public Class DataQualityManagement
     End Function
 
     Private Sub CheckRights()
-        Dim gl As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicy(ProvidedName)
-        m_SecPolicy = gl
+        m_SecPolicy = LROOESecurityProvider.GetInheritedSecPolicy(ProvidedName)
         ' Controls follow the write permission only at group level 500 or below; otherwise they
         ' stay disabled from CheckDataSource.
         If m_SecPolicy.GroupLevel <= 500 Then
@@ -111,7 +110,6 @@ Public Class DataQualityManagement
         Dim tmp As New PlugInLib.ucHeader
         tmp.ShowReports = False
         tmp.ShowHelp = False
-        Dim gl As LROOESecurityPolicy = LROOESecurityProvider.GetInheritedSecPolicy(ProvidedName)
         tmp.Title = ProvidedName
         tmp.Dock = DockStyle.Fill
     End Sub
@@ -311,10 +309,9 @@ Public Class DataQualityManagement
                 Dim strBezugsID As String = Spalte.Name.Replace("colBEZG_", "")
                 Dim drBezugsgroesse() As DataRow = dtBezugsgroessen.Select("Autoid = " & strBezugsID)
                 If drBezugsgroesse(0).Item("ColorCode").ToString <> "" Then
-                    Dim objColor As Object = drBezugsgroesse(0).Item("ColorCode")
                     ' ColorCode is read as an ARGB integer; an empty value keeps the default
                     ' header colour.
-                    Spalte.HeaderCell.Style.BackColor = Color.FromArgb(CType(objColor, Integer))
+                    Spalte.HeaderCell.Style.BackColor = Color.FromArgb(CType(drBezugsgroesse(0).Item("ColorCode"), Integer))
 
                 End If
                 Spalte.HeaderCell.ToolTipText = drBezugsgroesse(0).Item("Bereich").ToString & vbCrLf & drBezugsgroesse(0).Item("Anmerkung").ToString
@@ -491,15 +488,6 @@ Public Class DataQualityManagement
 
                     Dim spalte As DataGridViewColumn = dgMatrix.Columns(e.ColumnIndex)
 
-
-                    Dim theSender As Object
-
-                    theSender = sender
-                    Dim senderType As Type
-
-                    senderType = theSender.GetType
-
-                    Dim test As String = dgMatrix.CurrentCell.ToString()
                     m_MatrixSelectedCellBezugID = spalte.DataPropertyName.Replace("BEZG_", "")
                     m_MatrixSelectedCellLiegID = drv.Item("liegid").ToString
                     m_MatrixSelectedCellObjID = drv.Item("objid").ToString
@@ -575,8 +563,7 @@ Public Class DataQualityManagement
 
     Private Sub LoadBezugEingabeDaten()
         Try
-            Dim dt As DataTable = BezugDBLayer.GetBezugsgroessenZuweisungenByBezugID(m_ds, m_MatrixSelectedCellBezugID.Replace("BEZG_", ""), m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID)
-            m_dtBezugEingabe = dt
+            m_dtBezugEingabe = BezugDBLayer.GetBezugsgroessenZuweisungenByBezugID(m_ds, m_MatrixSelectedCellBezugID.Replace("BEZG_", ""), m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID)
             ' Marks all loaded rows Unchanged, so Speichern writes back only rows edited
             ' afterwards.
             m_dtBezugEingabe.AcceptChanges()
@@ -600,7 +587,7 @@ Public Class DataQualityManagement
 
                 ' The TOOLTIP_ column has no grid column, so it is read from the bound view by row
                 ' position. Example: the value of BEZG_12 pairs with TOOLTIP_12.
-                Dim toolTip As String = CType(dgMatrix.DataSource, DataView).ToTable.AsEnumerable.ElementAtOrDefault(e.RowIndex).Item(CType(dgMatrix.Columns(e.ColumnIndex), DataGridViewColumn).DataPropertyName.Replace("BEZG_", "TOOLTIP_")).ToString
+                Dim toolTip As String = CType(dgMatrix.DataSource, DataView).ToTable.AsEnumerable.ElementAtOrDefault(e.RowIndex).Item(dgMatrix.Columns(e.ColumnIndex).DataPropertyName.Replace("BEZG_", "TOOLTIP_")).ToString
 
                 ' Only cells whose value varies within the range show the list of assignments; all
                 ' other cells get an empty tooltip.
@@ -629,7 +616,7 @@ Public Class DataQualityManagement
             'Eingabedatum umsetzten eine tagsüber
             Dim dtLastBezugEingabe As DataTable = BezugDBLayer.GetLastActiveBezugEingabe(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, CInt(m_MatrixSelectedCellBezugID))
             If dtLastBezugEingabe IsNot Nothing Then
-                If dtLastBezugEingabe.Rows.Count > 0 AndAlso Not (tbEingabewert.Visible AndAlso tbEingabewert.Text.ToString = "") Then
+                If dtLastBezugEingabe.Rows.Count > 0 AndAlso Not (tbEingabewert.Visible AndAlso tbEingabewert.Text = "") Then
                     Dim drLastBezugEingabe As DataRow = dtLastBezugEingabe.AsEnumerable()(0)
                     ' Closes the last active assignment on the day before the new one starts, so
                     ' the two periods do not overlap. Example: a new valid-from of day 10 makes
@@ -641,17 +628,17 @@ Public Class DataQualityManagement
             End If
 
             If tbEingabewert.Visible Then
-                If tbEingabewert.Text.ToString <> "" AndAlso m_MatrixSelectedCellLiegID <> "" AndAlso m_MatrixSelectedCellBezugID <> "" Then
-                    BezugDBLayer.InsertBezugsgroessenZuweisungen(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, m_MatrixSelectedCellBezugID, tbEingabewert.Text.ToString, tbAnmerkung.Text.ToString, dtpGueltigVon.Value)
+                If tbEingabewert.Text <> "" AndAlso m_MatrixSelectedCellLiegID <> "" AndAlso m_MatrixSelectedCellBezugID <> "" Then
+                    BezugDBLayer.InsertBezugsgroessenZuweisungen(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, m_MatrixSelectedCellBezugID, tbEingabewert.Text, tbAnmerkung.Text, dtpGueltigVon.Value)
                     LoadBezugEingabeDaten()
-                    strBezugValue = tbEingabewert.Text.ToString
+                    strBezugValue = tbEingabewert.Text
                 Else
                     MsgBox("Eingabewert kann bei der Zuweisung nicht leer sein!", MsgBoxStyle.Information)
 
                 End If
             ElseIf chkEingabewert.Visible Then
                 If m_MatrixSelectedCellLiegID <> "" AndAlso m_MatrixSelectedCellBezugID <> "" Then
-                    BezugDBLayer.InsertBezugsgroessenZuweisungen(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, m_MatrixSelectedCellBezugID, chkEingabewert.Checked.ToString, tbAnmerkung.Text.ToString, dtpGueltigVon.Value)
+                    BezugDBLayer.InsertBezugsgroessenZuweisungen(m_ds, m_MatrixSelectedCellLiegID, m_MatrixSelectedCellObjID, m_MatrixSelectedCellBezugID, chkEingabewert.Checked.ToString, tbAnmerkung.Text, dtpGueltigVon.Value)
                     LoadBezugEingabeDaten()
                     strBezugValue = chkEingabewert.Checked.ToString
                 Else
@@ -757,7 +744,6 @@ Public Class DataQualityManagement
     Private Sub dgBezugDaten_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgBezugDaten.CellContentClick
         Try
             If e.RowIndex > -1 AndAlso e.ColumnIndex > -1 Then
-                Dim zeile As DataGridViewRow = dgBezugDaten.Rows(e.RowIndex)
                 Dim spalte As DataGridViewColumn = dgBezugDaten.Columns(e.ColumnIndex)
                 If spalte.Name.ToLower = "coldelete" Then
                     Dim result As MsgBoxResult = MsgBox("Wollen Sie die Zuweisung wirklich löschen? ", vbYesNo + vbQuestion)
@@ -919,7 +905,6 @@ Public Class DataQualityManagement
                 Case "Managementbericht"
                     ' The Managementbericht report receives a copy of its data.
                     e.UpdatedData = e.Data.Copy
-                    Dim dicFunctionsWithValue As New Dictionary(Of String, List(Of String))
 
             End Select
 
@@ -936,7 +921,7 @@ Public Class DataQualityManagement
     Private Sub dgMatrix_MouseDown(sender As Object, e As MouseEventArgs) Handles dgMatrix.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' A right click opens the matrix menu at the mouse position.
-            cmsMatrix.Show(CType(dgMatrix, Control), e.Location)
+            cmsMatrix.Show(dgMatrix, e.Location)
         End If
     End Sub
 

@@ -46,14 +46,14 @@ Public Class EditBereich
 
     Private Sub btnAddBereich_Click(sender As Object, e As EventArgs) Handles cmdAddBereich.Click
         ' Only an empty string is rejected; whitespace-only text passes to the duplicate check.
-        If tbBereich.Text.ToString <> "" Then
-            If BezugDBLayer.CheckIfBereichExists(m_ds, tbBereich.Text.ToString) = True Then
+        If tbBereich.Text <> "" Then
+            If BezugDBLayer.CheckIfBereichExists(m_ds, tbBereich.Text) = True Then
                 MsgBox("Der Bereich existiert bereits!", MsgBoxStyle.Information)
                 Exit Sub
             End If
             ' A new category starts with ColorCode 0, which Color.FromArgb turns into fully
             ' transparent black. Reloading afterwards makes the new row appear and rebinds m_dt.
-            BezugDBLayer.InsertUpdateBezugsgroessenBereich(m_ds, -1, tbBereich.Text.ToString, 0)
+            BezugDBLayer.InsertUpdateBezugsgroessenBereich(m_ds, -1, tbBereich.Text, 0)
             tbBereich.Clear()
             LoadDaten()
         Else

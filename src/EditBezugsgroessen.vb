@@ -42,12 +42,12 @@ Public Class EditBezugsgroessen
     End Sub
 
     Private Sub cmdAddBezugsgroesse_Click(sender As Object, e As EventArgs) Handles cmdAddBezugsgroesse.Click
-        If tbBezugsgroesse.Text.ToString <> "" Then
-            If BezugDBLayer.CheckIfBezugsgroesseExists(m_ds, tbBezugsgroesse.Text.ToString, cmbBereich.SelectedValue) = True Then
+        If tbBezugsgroesse.Text <> "" Then
+            If BezugDBLayer.CheckIfBezugsgroesseExists(m_ds, tbBezugsgroesse.Text, cmbBereich.SelectedValue) = True Then
                 MsgBox("Die Bezugsgröße existiert in diesem Bereich bereits!", MsgBoxStyle.Information)
                 Exit Sub
             End If
-            BezugDBLayer.InsertBezugsgroesse(m_ds, tbBezugsgroesse.Text.ToString, cmbTyp.Text, cmbBereich.SelectedValue)
+            BezugDBLayer.InsertBezugsgroesse(m_ds, tbBezugsgroesse.Text, cmbTyp.Text, cmbBereich.SelectedValue)
             tbBezugsgroesse.Clear()
             LoadDaten()
         Else
