@@ -374,8 +374,8 @@ Public Class DataQualityManagement
 
         Dim frm As New EditBereich(m_ds)
         Dim dlgresult As DialogResult = frm.ShowDialog()
-        ' Any result other than DialogResult.None (0) reloads the areas and the matrix.
-        If dlgresult <> 0 Then
+        ' Any result other than DialogResult.None reloads the areas and the matrix.
+        If dlgresult <> DialogResult.None Then
             LoadBereichComboBox()
             LoadBezugsgroessenByBereich()
         End If
@@ -395,7 +395,7 @@ Public Class DataQualityManagement
 
         Dim frm As New EditBezugsgroessen(m_ds)
         Dim dlgresult As DialogResult = frm.ShowDialog()
-        If dlgresult <> 0 Then
+        If dlgresult <> DialogResult.None Then
             LoadBereichComboBox()
             LoadBezugsgroessenByBereich()
         End If
