@@ -54,7 +54,7 @@ Public Module BezugDBLayer
     Public Function GetBezugsgroessenZuweisungenbyBereichAndGueltigkeit(ds As ISHDataSource, bereichID As Integer, von As Date, bis As Date, filterOn As Boolean, booleanAutoid As String) As DataTable
         Return Query(ds, ZuweisungSelect & "where (@p0 = -1 or b.BereichID = @p0) and z.DateFrom <= @p2 and (z.DateTo is null or z.DateTo >= @p1) " &
                      "and (@p3 = 0 or (lower(b.Typ) = 'boolean' and (@p4 = -1 or b.AutoID = @p4))) order by z.DateFrom, z.Autoid",
-                     bereichID, Day(von), Day(bis), If(filterOn, 1, 0), CInt(booleanAutoid))
+                     bereichID, DayText(von), DayText(bis), If(filterOn, 1, 0), CInt(booleanAutoid))
     End Function
 
     ''' <summary>Every object, in a stable order; the screen applies the boolean filter itself.</summary>
@@ -74,12 +74,12 @@ Public Module BezugDBLayer
 
     Public Sub InsertBezugsgroessenZuweisungen(ds As ISHDataSource, liegID As String, objID As String, bezugID As Integer, eingabewert As String, anmerkung As String, gueltigVon As Date)
         Execute(ds, "insert into T_BEZUGSGROESSEN_ZUWEISUNGEN (LIEGID, OBJID, BezugsRefID, Eingabewert, Anmerkung, DateFrom) values (@p0, @p1, @p2, @p3, @p4, @p5)",
-                liegID, objID, bezugID, eingabewert, anmerkung, Day(gueltigVon))
+                liegID, objID, bezugID, eingabewert, anmerkung, DayText(gueltigVon))
     End Sub
 
     Public Sub UpdateBezugsgroessenZuweisungen(ds As ISHDataSource, row As DataRow)
         Execute(ds, "update T_BEZUGSGROESSEN_ZUWEISUNGEN set Eingabewert = @p0, Anmerkung = @p1, DateFrom = @p2, DateTo = @p3 where Autoid = @p4",
-                row("Eingabewert"), row("Anmerkung"), Day(row("DateFrom")), Day(row("DateTo")), row("Autoid"))
+                row("Eingabewert"), row("Anmerkung"), DayText(row("DateFrom")), DayText(row("DateTo")), row("Autoid"))
     End Sub
 
     Public Sub DeleteBezugsgroesseZuweisung(ds As ISHDataSource, autoid As Integer)
@@ -106,8 +106,8 @@ Public Module BezugDBLayer
         Execute(ds, "delete from T_BEZUGSGROESSEN where AutoID = @p0", autoID)
     End Sub
 
-    ''' <summary>A date as the day it falls on; DBNull stays empty.</summary>
-    Private Function Day(value As Object) As Object
+    ''' <summary>A date as the text of the day it falls on ("yyyy-MM-dd"); DBNull stays empty.</summary>
+    Private Function DayText(value As Object) As Object
         If value Is Nothing OrElse IsDBNull(value) Then
             Return DBNull.Value
         End If

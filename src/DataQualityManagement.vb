@@ -107,11 +107,11 @@ Public Class DataQualityManagement
     End Sub
 
     Private Sub LoadHeader()
-        Dim tmp As New PlugInLib.ucHeader
-        tmp.ShowReports = False
-        tmp.ShowHelp = False
-        tmp.Title = ProvidedName
-        tmp.Dock = DockStyle.Fill
+        Dim header As New PlugInLib.ucHeader
+        header.ShowReports = False
+        header.ShowHelp = False
+        header.Title = ProvidedName
+        header.Dock = DockStyle.Fill
     End Sub
 
     Public Sub New()
@@ -236,11 +236,11 @@ Public Class DataQualityManagement
                         boolHasValues = True
                         'Wert eintragen, es muss richtiger Bereich lt. Datum dabei sein
                         If drBezugsgroessenZuweisung.Count >= 2 Then
-                            Dim exStr As String = ""
+                            Dim strToolTip As String = ""
                             Dim dicBezglisteWerte As New Dictionary(Of String, List(Of String))
 
                             For Each drZuweisung As DataRow In drBezugsgroessenZuweisung
-                                exStr &= "Wert: " & drZuweisung("Eingabewert").ToString & " // " & "DatumVon: " & drZuweisung("DateFrom").ToString & " // " & "DatumBis: " & drZuweisung("DateTo").ToString & vbCrLf
+                                strToolTip &= "Wert: " & drZuweisung("Eingabewert").ToString & " // " & "DatumVon: " & drZuweisung("DateFrom").ToString & " // " & "DatumBis: " & drZuweisung("DateTo").ToString & vbCrLf
 
                                 ' The dictionary only ever holds the key of the current
                                 ' Bezugsgroesse, so its list collects the distinct values in the
@@ -255,7 +255,7 @@ Public Class DataQualityManagement
                                 End If
                             Next
 
-                            drNewRow.Item("TOOLTIP_" & intBezugID) = exStr
+                            drNewRow.Item("TOOLTIP_" & intBezugID) = strToolTip
                             If dicBezglisteWerte(intBezugID).Count > 1 Then
                                 If drBezugsgroessen("Typ").ToString.ToLower = "text" Then
                                     drNewRow.Item("BEZG_" & intBezugID) = "**VARIIERT**"
